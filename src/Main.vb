@@ -27,36 +27,36 @@ Public Class Main
 
 
     Private Sub bHideBlur_Click(sender As Object, e As EventArgs) Handles bHideBlur.Click
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\W7ABT", "", "H")
         ' The service is stopped first so the window-manager files are not in use when they are
         ' deleted and replaced; Start below brings it back.
         ScMan.Stop()
-        Shell("CMD.EXE /C TAKEOWN /f %WINDIR%\system32\dwm.exe && ICACLS %WINDIR%\system32\dwm.exe /grant administrators:F", AppWinStyle.MinimizedFocus)
-        Shell("CMD.EXE /C TAKEOWN /f %WINDIR%\system32\uDWM.dll && ICACLS %WINDIR%\system32\uDWM.dll /grant administrators:F", AppWinStyle.MinimizedFocus)
-        ' Shell returns without waiting for CMD, so this pause gives TAKEOWN and ICACLS time to
-        ' finish; until they do, the deletes below can be refused.
-        System.Threading.Thread.Sleep(500)
+        ScMan.WaitForStatus(System.ServiceProcess.ServiceControllerStatus.Stopped)
+        Shell("CMD.EXE /C TAKEOWN /f %WINDIR%\system32\dwm.exe && ICACLS %WINDIR%\system32\dwm.exe /grant administrators:F", AppWinStyle.MinimizedFocus, True)
+        Shell("CMD.EXE /C TAKEOWN /f %WINDIR%\system32\uDWM.dll && ICACLS %WINDIR%\system32\uDWM.dll /grant administrators:F", AppWinStyle.MinimizedFocus, True)
+        ' Shell waits for CMD, so TAKEOWN and ICACLS have finished here; until they have, the deletes
+        ' below can be refused.
         My.Computer.FileSystem.DeleteFile(WD & "\system32\dwm.exe")
         My.Computer.FileSystem.DeleteFile(WD & "\system32\uDWM.dll")
         My.Computer.FileSystem.WriteAllBytes(WD & "\system32\dwm.exe", My.Resources.dwm, False)
         My.Computer.FileSystem.WriteAllBytes(WD & "\system32\uDWM.dll", My.Resources.udwm, False)
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\DWM", "HideBlur", "1", Microsoft.Win32.RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\W7ABT", "", "H")
         ScMan.Start()
         bHideBlur.Enabled = False
         bShowBlur.Enabled = True
     End Sub
 
     Private Sub bShowBlur_Click(sender As Object, e As EventArgs) Handles bShowBlur.Click
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\W7ABT", "", "S")
         ScMan.Stop()
-        Shell("CMD.EXE /C TAKEOWN /f %WINDIR%\system32\dwm.exe && ICACLS %WINDIR%\system32\dwm.exe /grant administrators:F", AppWinStyle.MinimizedFocus)
-        Shell("CMD.EXE /C TAKEOWN /f %WINDIR%\system32\uDWM.dll && ICACLS %WINDIR%\system32\uDWM.dll /grant administrators:F", AppWinStyle.MinimizedFocus)
-        System.Threading.Thread.Sleep(500)
+        ScMan.WaitForStatus(System.ServiceProcess.ServiceControllerStatus.Stopped)
+        Shell("CMD.EXE /C TAKEOWN /f %WINDIR%\system32\dwm.exe && ICACLS %WINDIR%\system32\dwm.exe /grant administrators:F", AppWinStyle.MinimizedFocus, True)
+        Shell("CMD.EXE /C TAKEOWN /f %WINDIR%\system32\uDWM.dll && ICACLS %WINDIR%\system32\uDWM.dll /grant administrators:F", AppWinStyle.MinimizedFocus, True)
         My.Computer.FileSystem.DeleteFile(WD & "\system32\dwm.exe")
         My.Computer.FileSystem.DeleteFile(WD & "\system32\uDWM.dll")
         My.Computer.FileSystem.CopyFile(WD & "\system32\dwm_backup_w7abt.exe", WD & "\system32\dwm.exe")
         My.Computer.FileSystem.CopyFile(WD & "\system32\uDWM_backup_w7abt.dll", WD & "\system32\uDWM.dll")
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\DWM", "HideBlur", "0", Microsoft.Win32.RegistryValueKind.DWord)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\W7ABT", "", "S")
         ScMan.Start()
         bHideBlur.Enabled = True
         bShowBlur.Enabled = False

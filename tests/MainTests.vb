@@ -83,4 +83,23 @@ Public Class MainTests
         Assert.False(Button(form, "bShowBlur").Enabled)
         form.Close()
     End Sub
+
+    ' The deletes rest on TAKEOWN and ICACLS having finished, however long they take.
+    <Fact>
+    Public Sub HideAndShowBlurWaitForSlowCommands()
+        Prepare(Nothing)
+        File.Delete("/tmp/w7abt-slow-cmd")
+        Dim searchPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Path.GetFullPath("../../../SlowCmd") & ":" & searchPath)
+        Try
+            Dim form = Start()
+            Button(form, "bHideBlur").PerformClick()
+            Assert.Equal(2, File.ReadAllLines("/tmp/w7abt-slow-cmd").Length)
+            Button(form, "bShowBlur").PerformClick()
+            Assert.Equal(4, File.ReadAllLines("/tmp/w7abt-slow-cmd").Length)
+            form.Close()
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+        End Try
+    End Sub
 End Class
