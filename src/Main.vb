@@ -1,5 +1,3 @@
-Imports System.Threading
-
 Public Class Main
     Dim WD As Object = Environment.GetEnvironmentVariable("windir", EnvironmentVariableTarget.Machine)
     Dim ScMan As New System.ServiceProcess.ServiceController("UxSms")
